@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 
-Friend Module mDeclare
+Public Module mDeclare
 
     Public cmm As New cComm
     Public cClr As New cColorACAD
