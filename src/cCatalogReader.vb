@@ -195,6 +195,7 @@ Public Class cCatalogReader
                         End If
                         ' After the loop this holds the number of options in group x.
                         ON_G_Counter(x) = y
+                        POs(x, y) = tT
                     Case "OG="
                         ' OG, ON, OD and OL attach to the most recent PO= line.
                         OGs(x, y) = tT

@@ -6,14 +6,19 @@ Friend Module mDriver
     Private Failure As Exception
     Private Timers As New List(Of Timer)
 
-    ''' <summary>
-    ''' Runs the steps 300 ms apart. A failing step is kept for Done and every open form closed.
-    ''' </summary>
     Sub Steps(ParamArray Actions() As Action)
+        StepsEvery(300, Actions)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the steps Interval ms apart. A failing step is kept for Done and every open form
+    ''' closed; so is a dialog still open 15 s after the last step.
+    ''' </summary>
+    Sub StepsEvery(ByVal Interval As Integer, ParamArray Actions() As Action)
         Failure = Nothing
         For i As Integer = 0 To Actions.Length
             Dim Act As Action = If(i < Actions.Length, Actions(i), Sub() Throw New TimeoutException("A dialog stayed open."))
-            Dim Tmr As New Timer With {.Interval = If(i < Actions.Length, 300 * (i + 1), 300 * i + 15000)}
+            Dim Tmr As New Timer With {.Interval = If(i < Actions.Length, Interval * (i + 1), Interval * i + 15000)}
             AddHandler Tmr.Tick, Sub()
                                      Tmr.Stop()
                                      Try
@@ -60,4 +65,27 @@ Friend Module mDriver
     Sub Raise(ByVal Ctrl As Control, ByVal EventName As String, Optional ByVal Args As EventArgs = Nothing)
         GetType(Control).GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctrl, {If(Args, EventArgs.Empty)})
     End Sub
+
+    ''' <summary>
+    ''' Writes a program Name into a new folder that records its first argument in the file
+    ''' Received; gives back the folder.
+    ''' </summary>
+    Function Recorder(ByVal Name As String, ByVal Received As String) As String
+        Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetRandomFileName)
+        IO.Directory.CreateDirectory(Folder)
+        IO.File.WriteAllText(IO.Path.Combine(Folder, Name), "#!/bin/sh" & vbLf & "echo ""$1"" > " & Received & vbLf)
+        Shell("chmod +x " & IO.Path.Combine(Folder, Name), AppWinStyle.Hide, True)
+        Return Folder
+    End Function
+
+    ''' <summary>
+    ''' Waits up to five seconds for a recorder to write the file, and gives back what it wrote.
+    ''' </summary>
+    Function Recorded(ByVal Received As String) As String
+        For Wait As Integer = 1 To 50
+            If IO.File.Exists(Received) AndAlso FileLen(Received) > 0 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return IO.File.ReadAllText(Received).Trim
+    End Function
 End Module
