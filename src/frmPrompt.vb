@@ -30,6 +30,9 @@ Public Class frmPrompt
         ' With the close box disabled, the OK and Cancel handlers set mDeclare.Cancel before
         ' closing, and FormClosed then reads it.
         disable.DisableCloseButton(Me.Handle)
+        ' Cancel closes the form only through its handler, so that mDeclare.Cancel is set before
+        ' FormClosed reads it: under Mono a button's DialogResult closes a modal form first.
+        Me.cmdCancel.DialogResult = DialogResult.None
 
     End Sub
 End Class
