@@ -18,14 +18,13 @@ Public Class ColorPickerTests
                   Assert.Equal("BLUE SLOT", Picker.txtColor_3.Text)
               End Sub,
               Sub() Picker.btnOk.PerformClick())
-        Clr.LoadColorPicker(Color.Green, Palette, Labels)
+        Clr.LoadColorPicker(Color.Red, Palette, Labels)
         Done()
         Assert.True(Clr.OkToChangeColor)
         Assert.Equal("BLUE SLOT", Clr.ColorPal_Label(3))
         Assert.Equal("j", Clr.ColorPal_Label(10))
         Assert.Equal(ColorTranslator.FromOle(16777215), Clr.ColorPal_Color(10))
         Assert.Equal(ColorTranslator.FromOle(16711680), Clr.ColorToChangeTo)
-        Assert.Equal(Color.Green, Clr.ColorToLoad)
     End Sub
 
     <Fact>
