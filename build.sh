@@ -16,3 +16,5 @@ export LD_LIBRARY_PATH="$ROOT/stubs/bin${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 export PATH="$ROOT/stubs:$PATH"
 export MONO_HELP_VIEWER="$ROOT/stubs/helpviewer"
 export CATALOG_DIR="$ROOT/stubs/catalogs"
+# The forms are laid out for Microsoft Sans Serif.
+export FONTCONFIG_FILE="$ROOT/stubs/fonts.conf"
