@@ -171,7 +171,12 @@ Public Class ColorPickerTests
         Dim Before As String = Environment.GetEnvironmentVariable("MONO_HELP_VIEWER")
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", IO.Path.Combine(Recorder("viewer", Received), "viewer"))
         Dim Clr As New cColorACAD
-        Steps(Sub() Picker.btnHelp.PerformClick(),
+        Steps(Sub()
+                  ' Help lies inside the widened form only when the forms are not scaled to another font.
+                  Raise(Picker.txtColor_1, "DoubleClick")
+                  Assert.InRange(Picker.btnHelp.Right, 0, Picker.ClientSize.Width)
+                  Picker.btnHelp.PerformClick()
+              End Sub,
               Sub() Picker.btnCancel.PerformClick())
         Clr.LoadColorPicker(Color.Red, Palette, Labels)
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Before)
