@@ -11,6 +11,7 @@ Public Class frmColorPicker
     ''' </summary>
     Dim PreviousColor(10) As Color
     Dim PreviousText(10) As String
+    Dim PreviousCode(10) As String
 
     Dim StartingDefault As Boolean
     Dim ColorText As String
@@ -48,9 +49,10 @@ Public Class frmColorPicker
 
         cClr.SetACADColors()
         For a = 1 To 10
-            ' Records each slot's label and colour as they were when the dialog opened.
+            ' Records each slot's label, colour and code as they were when the dialog opened.
             PreviousText(a) = txtColor(a).Text
             PreviousColor(a) = txtColor(a).BackColor
+            PreviousCode(a) = cClr.ColorPal_Code(a)
         Next
         ' A width of 340 hides Panel2, which starts at x = 328. Double-clicking a slot widens the
         ' form to 700 to show the colour charts.
@@ -73,7 +75,16 @@ Public Class frmColorPicker
 
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Dim a As Short
 
+        ' Puts back each slot, and what Add, Load Color or Default Color stored in cClr, as it was
+        ' when the dialog opened.
+        For a = 1 To 10
+            txtColor(a).Text = PreviousText(a)
+            txtColor(a).BackColor = PreviousColor(a)
+            cClr.ColorPal_Color(a) = PreviousColor(a)
+            cClr.ColorPal_Code(a) = PreviousCode(a)
+        Next
         ColorOk = False
         Me.Close()
     End Sub

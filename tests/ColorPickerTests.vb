@@ -31,7 +31,10 @@ Public Class ColorPickerTests
     Public Sub CancelCopiesNothingBack()
         Dim Clr As New cColorACAD
         Steps(Sub()
-                  Picker.txtColor_2.BackColor = Color.Black
+                  Raise(Picker.txtColor_2, "DoubleClick")
+                  Raise(Picker.picFullTop, "MouseMove", New MouseEventArgs(MouseButtons.None, 0, 30, 5, 0))
+                  Raise(Picker.picFullTop, "Click")
+                  Picker.btnAdd.PerformClick()
                   Picker.txtColor_1.Text = "changed"
               End Sub,
               Sub() Picker.btnCancel.PerformClick())
@@ -40,6 +43,10 @@ Public Class ColorPickerTests
         Assert.False(Clr.OkToChangeColor)
         Assert.Equal("a", Clr.ColorPal_Label(1))
         Assert.Equal(ColorTranslator.FromOle(65280), Clr.ColorPal_Color(2))
+        ' The slots and what Add stored in cClr are put back as well.
+        Assert.Equal("a", txtColor(1).Text, ignoreCase:=True)
+        Assert.Equal(ColorTranslator.FromOle(65280), txtColor(2).BackColor)
+        Assert.Equal(ColorTranslator.FromOle(65280), cClr.ColorPal_Color(2))
     End Sub
 
     <Fact>
