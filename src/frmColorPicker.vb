@@ -169,12 +169,12 @@ Public Class frmColorPicker
             .InitialDirectory = CurDir()
             .DefaultExt = ".pbp"
             If .ShowDialog() = DialogResult.OK Then
-                ' Opening the stream only confirms the file can be opened. The palette is then
-                ' read by file name, and the stream is closed afterwards.
+                ' Opening the stream only confirms the file can be opened. It is closed before
+                ' the palette is read by file name.
                 Filestream = .OpenFile
                 If Filestream IsNot Nothing Then
-                    Call LoadColorPalette(.FileName)
                     Filestream.Close()
+                    Call LoadColorPalette(.FileName)
                 End If
             End If
         End With
