@@ -496,12 +496,13 @@ Public Class frmColorPicker
     txtColor_9.TextChanged, txtColor_10.TextChanged
         'Texts can only be in uppercase
         If ColorIndex > 0 Then
-            ' This acts on the slot in ColorIndex, not on sender. Before Load sets ColorIndex to
-            ' 1, it is 0, so text set during construction is left as it is.
-            txtColor(ColorIndex).Text = UCase(txtColor(ColorIndex).Text)
+            ' This acts on the slot whose text changed. Before Load sets ColorIndex to 1, it is 0,
+            ' so text set during construction is left as it is.
+            Dim Slot As TextBox = CType(sender, TextBox)
+            Slot.Text = UCase(Slot.Text)
             ' Replacing Text moves the caret back to the start, so this puts it after the last
             ' character for continued typing.
-            SendKeys.Send("{END}")
+            Slot.SelectionStart = Len(Slot.Text)
         End If
     End Sub
 
