@@ -100,7 +100,7 @@ Public Class cCatalogReader
         TmpFile = tmpFileNam
     End Function
     ''' <summary>
-    ''' A line shorter than 3 characters makes Substring throw, and the reader is then left open.
+    ''' A line shorter than 3 characters holds no tag and is not counted.
     ''' </summary>
     Public Shared Function OptionCount(ByVal sTempfilenameX As String) As Integer
         Dim tL As String
@@ -109,7 +109,7 @@ Public Class cCatalogReader
         tReader = New System.IO.StreamReader(sTempfilenameX)
         Do While tReader.Peek <> -1
             tL = tReader.ReadLine
-            tT = Trim(UCase(tL.Substring(0, 3)))
+            tT = Trim(UCase(Left(tL, 3)))
             Select Case tT
                 Case "PO="
                     OptionCount = OptionCount + 1
@@ -125,7 +125,7 @@ Public Class cCatalogReader
         tReader = New System.IO.StreamReader(sTempfilenameX)
         Do While tReader.Peek <> -1
             tL = tReader.ReadLine
-            tT = Trim(UCase(tL.Substring(0, 3)))
+            tT = Trim(UCase(Left(tL, 3)))
             ' Only the single-digit tags G0= to G9= are counted. A line matches at most one value
             ' of i.
             For i = 0 To 9

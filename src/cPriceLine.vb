@@ -54,8 +54,8 @@ Public Class cPriceLine
 
             ' read the gathered price information and look for the options
             TextLine = sr.ReadLine()
-            ' Every line needs at least three characters or Substring throws.
-            pre = Trim(UCase(TextLine.Substring(0, 3)))
+            ' A line shorter than three characters holds no tag.
+            pre = Trim(UCase(Left(TextLine, 3)))
             If pre = "ON=" Then
                 OptionsSavedInFile = True
                 Exit Do
