@@ -26,8 +26,8 @@ Partial Class frmPrintSelection
         Me.btnCheckAll = New System.Windows.Forms.Button()
         Me.chklstPanelType = New System.Windows.Forms.CheckedListBox()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.bntCancel = New System.Windows.Forms.Button()
-        Me.bntOK = New System.Windows.Forms.Button()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.btnOK = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'btnReset
@@ -67,24 +67,24 @@ Partial Class frmPrintSelection
         Me.Label1.TabIndex = 9
         Me.Label1.Text = "Panel type name:"
         '
-        'bntCancel
+        'btnCancel
         '
-        Me.bntCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.bntCancel.Location = New System.Drawing.Point(136, 106)
-        Me.bntCancel.Name = "bntCancel"
-        Me.bntCancel.Size = New System.Drawing.Size(60, 22)
-        Me.bntCancel.TabIndex = 8
-        Me.bntCancel.Text = "&Cancel"
-        Me.bntCancel.UseVisualStyleBackColor = True
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.Location = New System.Drawing.Point(136, 106)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(60, 22)
+        Me.btnCancel.TabIndex = 8
+        Me.btnCancel.Text = "&Cancel"
+        Me.btnCancel.UseVisualStyleBackColor = True
         '
-        'bntOK
+        'btnOK
         '
-        Me.bntOK.Location = New System.Drawing.Point(136, 50)
-        Me.bntOK.Name = "bntOK"
-        Me.bntOK.Size = New System.Drawing.Size(60, 22)
-        Me.bntOK.TabIndex = 7
-        Me.bntOK.Text = "&OK"
-        Me.bntOK.UseVisualStyleBackColor = True
+        Me.btnOK.Location = New System.Drawing.Point(136, 50)
+        Me.btnOK.Name = "btnOK"
+        Me.btnOK.Size = New System.Drawing.Size(60, 22)
+        Me.btnOK.TabIndex = 7
+        Me.btnOK.Text = "&OK"
+        Me.btnOK.UseVisualStyleBackColor = True
         '
         'frmPrintSelection
         '
@@ -95,8 +95,8 @@ Partial Class frmPrintSelection
         Me.Controls.Add(Me.btnCheckAll)
         Me.Controls.Add(Me.chklstPanelType)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.bntCancel)
-        Me.Controls.Add(Me.bntOK)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnOK)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -112,6 +112,6 @@ Partial Class frmPrintSelection
     Friend WithEvents btnCheckAll As System.Windows.Forms.Button
     Friend WithEvents chklstPanelType As System.Windows.Forms.CheckedListBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents bntCancel As System.Windows.Forms.Button
-    Friend WithEvents bntOK As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnOK As System.Windows.Forms.Button
 End Class

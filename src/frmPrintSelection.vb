@@ -34,7 +34,7 @@ Public Class frmPrintSelection
 
     End Sub
 
-    Private Sub bntOk_Click(sender As System.Object, e As System.EventArgs) Handles bntOK.Click
+    Private Sub btnOK_Click(sender As System.Object, e As System.EventArgs) Handles btnOK.Click
         Dim bChecked As Boolean
         Dim ret As MsgBoxResult
         Dim I As Integer
@@ -78,7 +78,7 @@ Public Class frmPrintSelection
 
     End Sub
 
-    Private Sub bntCancel_Click(sender As System.Object, e As System.EventArgs) Handles bntCancel.Click
+    Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
         cPrint.bPrint = False
         Me.Visible = False : Me.Close()
         Return

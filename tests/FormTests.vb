@@ -24,7 +24,7 @@ Public Class FormTests
                   Assert.Equal({0}, Selection.chklstPanelType.CheckedIndices.Cast(Of Integer))
                   Selection.btnCheckAll.PerformClick()
               End Sub,
-              Sub() Selection.bntOK.PerformClick())
+              Sub() Selection.btnOK.PerformClick())
         Call New frmPrintSelection().ShowDialog()
         Done()
         Assert.True(cPrint.bPrint)
@@ -42,10 +42,10 @@ Public Class FormTests
         Steps(Sub()
                   Assert.Equal({"b.pty"}, Selection.chklstPanelType.CheckedItems.Cast(Of String))
                   Selection.btnReset.PerformClick()
-                  Selection.bntOK.PerformClick()
+                  Selection.btnOK.PerformClick()
               End Sub,
               Sub() Caption = Answer(DialogResult.OK),
-              Sub() Selection.bntCancel.PerformClick())
+              Sub() Selection.btnCancel.PerformClick())
         Call New frmPrintSelection().ShowDialog()
         Done()
         Assert.Equal("Print panel type...", Caption)
