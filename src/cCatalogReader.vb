@@ -44,10 +44,8 @@ Public Class cCatalogReader
 
     Public Shared Sub GetCatalogReaderStringBuilder(ByVal Pm As System.Text.StringBuilder, ByVal Pp As System.Text.StringBuilder, ByVal sTempFileNameX As System.Text.StringBuilder, _
     ByVal sTempFileNameY As System.Text.StringBuilder, Optional isProjectSpec As Boolean = False)
-        Dim chCallSelectMfg As System.Text.StringBuilder = New StringBuilder()
-        Dim chCallSelectPartNum As System.Text.StringBuilder = New StringBuilder()
         ' This path always uses the 32-bit library, whatever the OS reports.
-        Dim ret As Integer = cCatalogreaderdll32.CatReaderStringBuilder(Pm, Pp, sTempFileNameX, sTempFileNameY, pID)
+        cCatalogreaderdll32.CatReaderStringBuilder(Pm, Pp, sTempFileNameX, sTempFileNameY, pID)
         ' DoEvents lets the UI process pending messages after the blocking native call, which
         ' allows re-entrant event handlers.
         Application.DoEvents()
@@ -62,12 +60,12 @@ Public Class cCatalogReader
         ' only in a process of matching bitness.
         If cWindows.Is64BitOperatingSystem Then
             If isProjectSpec Then
-                Dim ret As Integer = cCatalogreaderdll32.CatReader(Pm, Pp, sTempFileNameX, sTempFileNameY, pID)
+                cCatalogreaderdll32.CatReader(Pm, Pp, sTempFileNameX, sTempFileNameY, pID)
             Else
-                Dim ptrOutput As IntPtr = cCatalogreaderdll64.CatReader(Pm, Pp, sTempFileNameX, sTempFileNameY, pID, chCallSelectMfg, chCallSelectPartNum)
+                cCatalogreaderdll64.CatReader(Pm, Pp, sTempFileNameX, sTempFileNameY, pID, chCallSelectMfg, chCallSelectPartNum)
             End If
         Else
-            Dim ret As Integer = cCatalogreaderdll32.CatReader(Pm, Pp, sTempFileNameX, sTempFileNameY, pID)
+            cCatalogreaderdll32.CatReader(Pm, Pp, sTempFileNameX, sTempFileNameY, pID)
         End If
         Application.DoEvents()
     End Sub
@@ -78,12 +76,12 @@ Public Class cCatalogReader
     Public Shared Sub GetPriceInformation(ByVal pN As String, ByVal catalogCode As String, ByVal optionsPassed As String, ByVal tempFileName As String, Optional isProjectSpc As Boolean = False)
         If cWindows.Is64BitOperatingSystem Then
             If isProjectSpc Then
-                Dim ret As Integer = cCatalogreaderdll32.PriceInfo(pN, catalogCode, optionsPassed, tempFileName, pID)
+                cCatalogreaderdll32.PriceInfo(pN, catalogCode, optionsPassed, tempFileName, pID)
             Else
-                Dim ret As Integer = cCatalogreaderdll64.PriceInfo(pN, catalogCode, optionsPassed, tempFileName, pID)
+                cCatalogreaderdll64.PriceInfo(pN, catalogCode, optionsPassed, tempFileName, pID)
             End If
         Else
-            Dim ret As Integer = cCatalogreaderdll32.PriceInfo(pN, catalogCode, optionsPassed, tempFileName, pID)
+            cCatalogreaderdll32.PriceInfo(pN, catalogCode, optionsPassed, tempFileName, pID)
         End If
     End Sub
     

@@ -55,7 +55,7 @@ Public Class cColorACAD
     Public ColorPal_Color(10) As Color
     Public ColorPal_Label(10) As String
     Public ColorPal_Code(10) As String
-    Private Color_Load As Color, Color_ChangeTo As Color
+    Private Color_Load As Color
     ''' <summary>
     ''' One picker form per instance of this class. ColorToChangeTo, OkToChangeColor and
     ''' PreviouseColor all read from it, so they reflect the most recent LoadColorPicker call.
