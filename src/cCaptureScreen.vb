@@ -12,10 +12,8 @@ Public Class cCaptureScreen
     Public Function GetFormImage(ByVal Ctrl As Control) As Bitmap
         Dim FormImage As Bitmap
         Dim FormGraphics As Graphics
-        Dim FormSize As Size
 
-        FormSize = Ctrl.ClientSize
-        FormImage = New Bitmap(FormSize.Width, Ctrl.ClientSize.Height)
+        FormImage = New Bitmap(Ctrl.ClientSize.Width, Ctrl.ClientSize.Height)
 
         FormGraphics = Graphics.FromImage(FormImage)
 

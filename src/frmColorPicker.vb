@@ -201,11 +201,7 @@ Public Class frmColorPicker
         For ColorItem = 1 To 10
             cmm.INI_Write("Palette Colors", "Color_" & ColorItem, CStr(ColorTranslator.ToOle(txtColor(ColorItem).BackColor)), SavePath)
             cmm.INI_Write("Palette Labels", "Label_" & ColorItem, txtColor(ColorItem).Text, SavePath)
-            If cClr.ColorPal_Code(ColorItem) = "" Then
-                cmm.INI_Write("Palette Codes", "Code_" & ColorItem, cClr.ColorPal_Code(ColorItem), SavePath)
-            Else
-                cmm.INI_Write("Palette Codes", "Code_" & ColorItem, cClr.ColorPal_Code(ColorItem), SavePath)
-            End If
+            cmm.INI_Write("Palette Codes", "Code_" & ColorItem, cClr.ColorPal_Code(ColorItem), SavePath)
         Next
     End Sub
 
@@ -218,7 +214,7 @@ Public Class frmColorPicker
                 ' their ToString text. If nothing matches, lblColorText and lblColor keep their
                 ' previous values.
                 If PreColor.ToString = ACAD_Color(Index).ToString Then
-                    lblColorText.Text = CStr(CInt(Index))
+                    lblColorText.Text = CStr(Index)
                     lblColor.BackColor = ACAD_Color(Index)
                     Exit For
                 End If

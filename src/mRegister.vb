@@ -4,8 +4,7 @@ Module mRegister
     Public Function GetString(ByVal keyName As String) As String
         '******************************************************************************
         '* Return a String value from the Registry.                                   *
-        Dim result As String = Registry.GetValue(keyName, "", "")
-        ' result is "" when the key's default value is unset, but Nothing when the key is missing.
-        Return result
+        ' The result is "" when the key's default value is unset, but Nothing when the key is missing.
+        Return Registry.GetValue(keyName, "", "")
     End Function
 End Module
