@@ -23,23 +23,15 @@ Public Class cPriceLine
 
     Shared Sub OptionsPassIntoPriceLineInfo(ByRef optionsPassedIntoPriceLine As String, ByRef count As Integer)
         Dim position As Integer
-        Dim OPLITemp, OPLITemp2 As String
-        Dim count2 As Integer
 
-        OPLITemp = optionsPassedIntoPriceLine
-        count2 = count
         'below is the situation when there is a ?? in the optionsPassedInto
         ' and we want only the options to the left of the ?? to be looked at
-        position = InStr(OPLITemp, "??")
+        position = InStr(optionsPassedIntoPriceLine, "??")
         ' Only a "??" after the first character trims the string; "A|B??C" gives position 5, keeps
         ' "A|B" and lowers count by one.
         If position > 1 Then
-            OPLITemp2 = OPLITemp.Remove(position - 1)
-            optionsPassedIntoPriceLine = OPLITemp2
-            count = count2 - 1
-        Else
-            optionsPassedIntoPriceLine = OPLITemp
-            count = count2
+            optionsPassedIntoPriceLine = optionsPassedIntoPriceLine.Remove(position - 1)
+            count = count - 1
         End If
     End Sub
 
@@ -75,13 +67,10 @@ Public Class cPriceLine
         Dim ONtemp As String = ""
         Dim ODtemp As String = ""
         Dim OGtemp As String = ""
-        Dim oCount As Integer = 0
         Dim ONSeps() As Char 'array used for breaking up the ON string
         Dim TextLine As String
-        Dim hex_Char As String = "fffd" ' = character that can't be typed in
-        Dim decValue As Integer = Int32.Parse(hex_Char, System.Globalization.NumberStyles.AllowHexSpecifier)
-        Dim strX As String = Char.ConvertFromUtf32(decValue)
-        Dim HEI_Char As String = Char.ConvertFromUtf32(2)
+        Dim Sep_Char As String = Char.ConvertFromUtf32(&HFFFD) ' = character that can't be typed in
+        Dim OD_Sep_Char As String = Char.ConvertFromUtf32(2)
         Dim sr As New System.IO.StreamReader(sTempFileNamePL)
         Dim noOptions As Boolean = False
         Try
@@ -100,16 +89,16 @@ Public Class cPriceLine
                         Case "ON="
                             ' Names, groups and levels use U+FFFD between values; descriptions use
                             ' char 2. Both become | for the Split below.
-                            sText = sText.Replace(strX, "|")
+                            sText = sText.Replace(Sep_Char, "|")
                             ONtemp = sText
                         Case "OD="
-                            sText = sText.Replace(HEI_Char, "|")
+                            sText = sText.Replace(OD_Sep_Char, "|")
                             ODtemp = sText
                         Case "OG="
-                            sText = sText.Replace(strX, "|")
+                            sText = sText.Replace(Sep_Char, "|")
                             OGtemp = sText
                         Case "OL="
-                            sText = sText.Replace(strX, "|")
+                            sText = sText.Replace(Sep_Char, "|")
                             OLtemp = sText
                     End Select
                 Loop
