@@ -46,6 +46,8 @@ Public Class frmColorPicker
         Icon = IconIcon
 
         ColorIndex = 1
+        ' Closed releases the help object, and the same form is shown again at the next opening.
+        cHelpACADColor = New cHelp
 
         cClr.SetACADColors()
         For a = 1 To 10

@@ -177,19 +177,23 @@ Public Class ColorPickerTests
         Dim Received As String = IO.Path.GetTempFileName
         Dim Before As String = Environment.GetEnvironmentVariable("MONO_HELP_VIEWER")
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", IO.Path.Combine(Recorder("viewer", Received), "viewer"))
-        Dim Clr As New cColorACAD
-        Steps(Sub()
-                  ' Help lies inside the widened form only when the forms are not scaled to another font.
-                  Raise(Picker.txtColor_1, "DoubleClick")
-                  Assert.InRange(Picker.btnHelp.Right, 0, Picker.ClientSize.Width)
-                  Picker.btnHelp.PerformClick()
-              End Sub,
-              Sub() Picker.btnCancel.PerformClick())
-        Clr.LoadColorPicker(Color.Red, Palette, Labels)
-        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Before)
-        Done()
         Dim HelpFile As String = IO.Path.Combine(Application.StartupPath, "ACADColr.hlp")
-        Assert.Equal(HelpFile, Recorded(Received))
+        ' cColorACAD shows the same picker form at each opening, so Help must work on the second too.
+        Dim Clr As New cColorACAD
+        For Opening As Integer = 1 To 2
+            IO.File.Delete(Received)
+            Steps(Sub()
+                      ' Help lies inside the widened form only when the forms are not scaled to another font.
+                      Raise(Picker.txtColor_1, "DoubleClick")
+                      Assert.InRange(Picker.btnHelp.Right, 0, Picker.ClientSize.Width)
+                      Picker.btnHelp.PerformClick()
+                  End Sub,
+                  Sub() Picker.btnCancel.PerformClick())
+            Clr.LoadColorPicker(Color.Red, Palette, Labels)
+            Done()
+            Assert.Equal(HelpFile, Recorded(Received))
+        Next
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Before)
         Assert.True(IO.File.Exists(HelpFile))
     End Sub
 
